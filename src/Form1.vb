@@ -77,9 +77,9 @@ Public Class Form1
             tch = 0
             For Each tch2 In System.IO.Ports.SerialPort.GetPortNames()
                 Cmb_comm.Items.Add(tch2)
-                tch3 = Len(tch2) - 3
-                ' Keeps the highest port number. Names are taken as three letters plus digits, so
-                ' "COM12" gives 12. A name that does not fit throws, ending the scan at the catch
+                tch3 = Len(tch2) - Len(tch2.TrimEnd("0123456789".ToCharArray()))
+                ' Keeps the highest port number, the digits that end the name: "COM12" gives 12,
+                ' "/dev/ttyUSB1" gives 1. A name without them throws, ending the scan at the catch
                 ' message.
                 If CInt(Strings.Right(tch2, tch3)) > tch Then tch = CInt(Strings.Right(tch2, tch3))
             Next
@@ -219,7 +219,7 @@ Public Class Form1
 
     Private Sub Cmb_comm_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Cmb_comm.SelectedIndexChanged
         Dim tch As Integer
-        tch = Len(Cmb_comm.SelectedItem) - 3
+        tch = Len(Cmb_comm.SelectedItem) - Len(Cmb_comm.SelectedItem.TrimEnd("0123456789".ToCharArray()))
         dkh = CInt(Strings.Right(Cmb_comm.SelectedItem, tch))
         But_dkck.Enabled = True
 
