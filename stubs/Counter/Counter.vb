@@ -8,7 +8,7 @@ Module Counter
     ''' <summary>
     ''' Milliseconds before each answer, as the device takes to reply.
     ''' </summary>
-    Private Const AnswerPause As Integer = 30
+    Private Const AnswerPause As Integer = 100
     ''' <summary>
     ''' How long the boot loader waits for ten &amp;HAC before it starts the program.
     ''' </summary>
@@ -106,14 +106,20 @@ Module Counter
         End SyncLock
     End Sub
 
+    ''' <summary>
+    ''' Reads the line until socat ends.
+    ''' </summary>
     Private Sub Receive()
         Dim chunk(4095) As Byte
-        Do
-            Dim count = line.Read(chunk, 0, chunk.Length)
-            For i = 0 To count - 1
-                incoming.Add(chunk(i))
-            Next
-        Loop
+        Try
+            Do
+                Dim count = line.Read(chunk, 0, chunk.Length)
+                For i = 0 To count - 1
+                    incoming.Add(chunk(i))
+                Next
+            Loop
+        Catch ex As IOException
+        End Try
     End Sub
 
     Private Sub Send(ByVal ParamArray bytes As Byte())
