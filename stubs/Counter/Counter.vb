@@ -228,10 +228,10 @@ Module Counter
     Private Sub LinkRequest()
         Console.WriteLine("<- link request")
         If state = "program" Then
-            Answer(&HCA, &H1)
+            Send(&HCA, &H1)
         Else
             linked = True
-            Answer(&HCF, &HCF)
+            Send(&HCF, &HCF)
         End If
     End Sub
 
