@@ -895,10 +895,11 @@ Public Class Form1
                 Dim bb As String
                 ' Takes the eight characters before the three-character extension: a name ending
                 ' 12345678.XH gives 12345678. Both sides are read as hex numbers. OK on the prompt
-                ' stops the update; Cancel goes on.
+                ' closes the port and stops the update; Cancel goes on.
                 bb = Mid(Lab_wjm.Text, Len(Lab_wjm.Text) - 10, 8)
                 If (Val("&H" & Trim(rjbh)) = Val("&H" & Trim(bb))) Then
                     If MsgBox("本机软件已是最高版本，不建议升级！" + vbNewLine + "如需继续升级请选择【取消】", MsgBoxStyle.OkCancel, "升级提示") = MsgBoxResult.Ok Then
+                        MSComm1.PortOpen = False
                         Exit Sub
                     End If
                 End If

@@ -48,6 +48,18 @@ Public Class SerialJobTests
     End Sub
 
     <Fact>
+    Public Sub OkOnTheSameVersionPromptStopsTheUpgradeAndFreesThePort()
+        Using counter As New Counter(1, "0050123456"), window As New Window
+            window.Import(WriteUpgradeFile("50123456.XH", "0050123456", 700))
+            window.Form.But_sdxz.PerformClick()
+            Assert.DoesNotContain("擦除", window.Form.Txb_xxck.Text)
+            window.Form.Button3.PerformClick()
+            Assert.Equal({"本机软件已是最高版本，不建议升级！" & vbNewLine & "如需继续升级请选择【取消】"}, window.Messages)
+            Assert.StartsWith("当前版本：0050", window.Form.Txt_sbxx.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ABlockAnsweredWithAWrongChecksumEndsTheUpgrade()
         Using counter As New Counter(1), window As New Window, line As New FileStream("/dev/ttyUSB1", FileMode.Open, FileAccess.Write, FileShare.ReadWrite)
             window.Import(WriteUpgradeFile("noise.XH", "0200123456", 1300))
