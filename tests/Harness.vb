@@ -36,6 +36,25 @@ Public Class Window
         Form.But_dkwj.PerformClick()
     End Sub
 
+    ''' <summary>
+    ''' Clicks a menu item with the program's working directory set to directory, as if it had
+    ''' been started there, then sets it back.
+    ''' </summary>
+    Public Sub ClickFrom(ByVal directory As String, ByVal item As ToolStripItem)
+        Dim started = Environment.CurrentDirectory
+        Environment.CurrentDirectory = directory
+        Try
+            item.PerformClick()
+        Finally
+            Environment.CurrentDirectory = started
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The folder of stand-ins, where the README starts the program.
+    ''' </summary>
+    Public Shared ReadOnly Stubs As String = Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "..", "..", "..", "..", "stubs"))
+
     Public Sub Dispose() Implements IDisposable.Dispose
         answering.Stop()
         Form.Close()

@@ -16,6 +16,35 @@ Public Class WindowJobTests
     End Sub
 
     <Fact>
+    Public Sub FailureHelpShowsTheFourRepairSteps()
+        Using window As New Window
+            window.Form.Button2.PerformClick()
+            Assert.Equal(1, window.Messages.Count)
+            Assert.Equal({"1、", "2、", "3、", "4、"}, window.Messages(0).Split({vbCrLf & vbCrLf}, StringSplitOptions.None).Select(Function(stepText) stepText.Substring(0, 2)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DriverItemsRunTheirInstallersFromTheWorkingDirectory()
+        Using window As New Window
+            window.ClickFrom(Window.Stubs, window.Form.PL2303驱动ToolStripMenuItem)
+            window.ClickFrom(Window.Stubs, window.Form.CH340驱动ToolStripMenuItem)
+            Assert.Empty(window.Messages)
+            window.ClickFrom(Path.GetTempPath(), window.Form.PL2303驱动ToolStripMenuItem)
+            Assert.Equal(1, window.Messages.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AuxiliaryToolItemRunsTheTool()
+        Using window As New Window
+            ' Without a window manager the minimised state does not read back, so it is not asserted.
+            window.ClickFrom(Window.Stubs, window.Form.升级软件ToolStripMenuItem)
+            Assert.Empty(window.Messages)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SpecialSettingsWarnAndKeepTheirStateWhenHidden()
         Using window As New Window
             Dim boxes = {window.Form.CheckBox1, window.Form.CheckBox2, window.Form.ChB_ccdw}
