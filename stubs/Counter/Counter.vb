@@ -22,7 +22,10 @@ Module Counter
     ''' number, 31-50 model (1-based).
     ''' </summary>
     Private parameters(208) As Byte
-    Private ReadOnly programBlocks As New List(Of Byte())
+    ''' <summary>
+    ''' How many program blocks were written since the last erase.
+    ''' </summary>
+    Private programBlocks As Integer
     ''' <summary>
     ''' "off", "program" (its program runs) or "boot" (its boot loader runs).
     ''' </summary>
@@ -248,7 +251,7 @@ Module Counter
             bootUntil = DateTime.Now.AddMilliseconds(BootWait)
         ElseIf first = &HCA AndAlso rest(0) >= &HC1 AndAlso rest(0) <= &HC4 AndAlso state = "boot" Then
             Console.WriteLine("erase " & rest(0).ToString("X2") & ": program area cleared")
-            programBlocks.Clear()
+            programBlocks = 0
             Answer(&HCF, &H1)
         End If
     End Sub
@@ -272,12 +275,12 @@ Module Counter
             Answer(&HCF, &HA4)
         ElseIf header = 62 Then
             Array.Copy(rest, parameters, 209)
-            Console.WriteLine("<- parameter block: " & Describe(parameters) & "; the program starts (" & programBlocks.Count & " blocks)")
+            Console.WriteLine("<- parameter block: " & Describe(parameters) & "; the program starts (" & programBlocks & " blocks)")
             Answer(&HCF, &H1)
             state = "program"
         Else
-            programBlocks.Add(rest.Take(512).ToArray())
-            Console.WriteLine("<- program block " & programBlocks.Count & If(header = 63, " (last)", ""))
+            programBlocks += 1
+            Console.WriteLine("<- program block " & programBlocks & If(header = 63, " (last)", ""))
             Answer(&HCF, &H1)
         End If
     End Sub
