@@ -330,7 +330,7 @@ Public Class Form1
                 Lab_fxxh.Text = "附显型号：" & dm_zh(131, 20)
                 Lab_wxxh.Text = "外显型号：" & dm_zh(151, 20)
                 Lab_xgsj.Text = "修改时间：" & dm_zh(171, 30)
-                rjxym = dm_zh(201, 4)
+                rjxym = dm_zh(201, 4).TrimEnd(Chr(0))
                 Lab_wjm.Text = OpenFileDialog1.FileName
             Catch ex As Exception
                 LoadFile = False

@@ -22,7 +22,7 @@ Public Class StartAndFileTests
             Assert.Equal("文件大小：1300", window.Form.Lab_wjdx.Text)
             Assert.Equal("00000   03 0A 11 18 1F 26 2D 34 3B 42 49 50 57 5E 65 6C ", window.Form.Rtb_wjnr.Lines(2))
             Assert.Equal(82, window.Form.Rtb_wjnr.Lines.Count(Function(row) row.Length > 0) - 1)
-            Assert.StartsWith("82F0", window.Form.Lab_xyh.Text)
+            Assert.Equal("效应和：82F0", window.Form.Lab_xyh.Text)
             Assert.True(window.Form.But_sdxz.Enabled)
         End Using
     End Sub
