@@ -644,7 +644,7 @@ Public Class Form1
         Try
             ProgressBar1.Value = 0
             ' Repair mode waits up to 6 s in link mode. RThreshold 1 lets OnComm see single bytes,
-            ' so Delay ends once &HAF then &HFA arrive.
+            ' so Delay ends once &HAF then &HFA arrive; without that pair the repair fails.
             If RB_xbxz.Checked = True Then
                 But_sdxz.Enabled = False
                 MSComm1.InBufferCount = 0
@@ -652,7 +652,7 @@ Public Class Form1
                 xzjs_z = "链接"
                 xzjs_w = 0
                 Txb_xxck.Text = "请在5秒内开启点钞机电源！"
-                If Delay(6000) = False Then
+                If Delay(6000) = False Or xzjs_w <> 2 Then
                     Txb_xxck.Text = "点钞机电源长时间未开启，升级失败"
                     XZZCCX = False
                     Exit Function

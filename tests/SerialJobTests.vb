@@ -80,16 +80,25 @@ Public Class SerialJobTests
 
     <Fact>
     Public Sub RepairsOnlyWhenTheCounterIsSwitchedOn()
-        Using counter As New Counter(1), window As New Window
+        Using counter As New Counter(1), window As New Window, counterEnd As New FileStream(Path.Combine(Path.GetTempPath(), "counter-ttyUSB1"), FileMode.Open, FileAccess.Write, FileShare.ReadWrite)
             window.Import(WriteUpgradeFile("repair.XH", "0200123456", 1300))
             window.Form.RB_xbxz.PerformClick()
             window.Form.But_sjxf.PerformClick()
             Assert.Equal("点钞机电源长时间未开启，升级失败", window.Form.Txb_xxck.Text)
 
+            ' Only the first byte of the pair that a counter sends when switched on: no link.
+            Dim atThePrompt As Action = Sub()
+                                            counterEnd.WriteByte(&HAF)
+                                            counterEnd.Flush()
+                                        End Sub
             AddHandler window.Form.Txb_xxck.TextChanged,
                 Sub()
-                    If window.Form.Txb_xxck.Text = "请在5秒内开启点钞机电源！" Then counter.Switch("on")
+                    If window.Form.Txb_xxck.Text = "请在5秒内开启点钞机电源！" Then atThePrompt()
                 End Sub
+            window.Form.But_sjxf.PerformClick()
+            Assert.Equal("点钞机电源长时间未开启，升级失败", window.Form.Txb_xxck.Text)
+
+            atThePrompt = Sub() counter.Switch("on")
             window.Form.But_sjxf.PerformClick()
             Assert.Contains("程 序 修 复 成 功", window.Form.Txb_xxck.Text)
         End Using
