@@ -105,8 +105,6 @@ Public Class Form1
         End Try
     End Sub
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim AA As Byte
-        Dim AA3(0 To 2) As Byte
         sjzcw = 0
         If CheckBox3.Checked = True Then
             CheckBox1.Visible = True
@@ -133,7 +131,6 @@ Public Class Form1
     ''' Resume Next lets the Err check catch a failure from any setting.
     ''' </summary>
     Public Function cksz() As Boolean
-        Dim ss, contral As String
         Err.Clear()
         On Error Resume Next
         MSComm1.CommPort = dkh '连接的端口号
@@ -268,7 +265,6 @@ Public Class Form1
     End Function
     Function LoadFile(ByVal FileName As String) As Boolean
         Dim FilebufferLenght As Long
-        Dim Chr_High_Low As Byte
         Dim Num_Hex_Buffer(0 To 1) As Byte
         If FileName = "" Then
             LoadFile = ""
@@ -347,9 +343,9 @@ Public Class Form1
         Dim tch4 As Integer
         Dim tch5 As Long
         Dim tch6 As String
-        Dim i, j As Integer
+        Dim i As Integer
         Dim tch7 As String
-        Dim tch42, tch43, tch44, tch45, tch46 As Integer
+        Dim tch42, tch43, tch44 As Integer
 
         OpenFileDialog1.Filter = "下载文件 (*.XH)|*.XH"
         OpenFileDialog1.FilterIndex = 2
@@ -624,14 +620,9 @@ Public Class Form1
     End Function
 
     Function XZZCCX() As Boolean '串口下载
-        Dim AA, AA2 As Integer   '双方选定升级的基本文件
         Dim IDD As Integer '传输数据标识
-        Dim STXZSB, EHXZSB As Integer
-        Dim Call_JS_SJ As Byte
-        Dim Full_Frame As Boolean
+        Dim STXZSB As Integer
         Dim AA1() As Byte
-        Dim ERR_CNT As Integer
-        Dim js As Long
         If But_dkck.Enabled = True Then
             Call MsgBox("请先开启通信口")
             XZZCCX = False
