@@ -3,7 +3,6 @@ Imports System.IO
 ''' Runs on one thread; every wait pumps the message loop so OnComm events arrive during it.
 ''' </summary>
 Public Class Form1
-    Private fctm As String
     Private dkh As String
     ''' <summary>
     ''' Byte count of the latest receive event; Delay clears it and waits for it to change.
@@ -115,8 +114,6 @@ Public Class Form1
             CheckBox2.Visible = False
             ChB_ccdw.Visible = False
         End If
-        fctm = Me.Text
-        Text = fctm
         Cmb_comm.Items.Clear()
         BindPort()
     End Sub
@@ -301,9 +298,6 @@ Public Class Form1
                         ' caught and LoadFile returns False, with both buffers already cleared.
                         Hex_File_Data_Buffer(HexFile_Lenght) = Val("&H" & enc.GetChars(Num_Hex_Buffer))
                         HexFile_Lenght += 1
-                        If (HexFile_Lenght Mod 16) = 0 Then
-                            HexFile_Lenght = HexFile_Lenght
-                        End If
                     Else
                         YD_File_Data_Buffer(YD_File_Lenght) = Val("&H" & enc.GetChars(Num_Hex_Buffer))
                         YD_File_Lenght += 1
@@ -388,14 +382,11 @@ Public Class Form1
                     tch6 = tch6 + tch7 & vbNewLine
                 Next tch42
                 Rtb_wjnr.Text = Rtb_wjnr.Text + tch6
-                Lab_xyh.Text = "效应和："
-
                 Lab_xyh.Text = rjxym
 
                 ' Hex gives uppercase digits without leading zeros. The label shows the sum only
                 ' when that text equals rjxym, and keeps rjxym otherwise.
                 If Lab_xyh.Text = Hex(i) Then Lab_xyh.Text = "效应和：" & Hex(i)
-                But_sdxz.Enabled = True
                 But_sdxz.Enabled = True
 
                 Rtb_wjnr.Select(Rtb_wjnr.TextLength, 1)
@@ -539,7 +530,6 @@ Public Class Form1
 
         MSComm1.InBufferCount = 0
         MSComm1.InputLen = 0
-        AA = 0
         AA = 62            '发送帧格式
         BB(0) = 62
         MSComm1.Output = BB
@@ -989,9 +979,7 @@ Public Class Form1
     Private Sub sjjc()
         If But_ljdk.Enabled = False Then Exit Sub
         ljzt = False '连接状态为假
-        Dim xx As String
         Try
-            ReDim Preserve ARR_FS(0 To 9)
             But_sjjc.Enabled = False
             Txt_sbxx.Text = ""
             TextBox8.Text = ""
@@ -1002,9 +990,7 @@ Public Class Form1
             MSComm1.Output = ARR_FS
             MSComm1.RThreshold = 290
             js_cnt = 0
-            ARR_FS = New Byte() {&HEA, &HEA, &HEA, &HEA, &HEA, &HEA, &HEA, &HEA, &HEA, &HEA}
             MSComm1.Output = ARR_FS
-            MSComm1.RThreshold = 290
             If Delay(4000) = False Then
 
                 Txb_xxck.Text = "连接设备失败!"
@@ -1015,15 +1001,12 @@ Public Class Form1
                 If js_cnt = 290 Then
                     ' The reply uses the same field layout as the file's parameter area: 1 to 4
                     ' version, 5 to 10 number, 31 to 50 model.
-                    xx = dm_zh2(1, 10)
-
                     rjdm1 = dm_zh2(1, 10)
 
-                    rjbh = Trim(xx)
+                    rjbh = Trim(rjdm1)
                     But_dkwj.Enabled = True
                     Txt_sbxx.Text = Txt_sbxx.Text & "当前版本：" & dm_zh2(1, 4)
                     TextBox8.Text = "软件编号：" & dm_zh2(5, 6)
-                    xx = (dm_zh2(11, 20))
                     TextBox9.Text = "主导机型：" & dm_zh2(31, 20)
                     Txb_xxck.Text = Txb_xxck.Text & "机器信息读取成功！" + vbCrLf
                     ljzt = True
