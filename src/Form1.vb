@@ -466,11 +466,11 @@ Public Class Form1
         Call Delay2(50)
         ' Checksum is the header plus all 512 data bytes, modulo 256. Header 58 and a data sum of
         ' 130000 give 130058 Mod 256 = 10.
-        BB(0) = Val("&H" & Hex(AA Mod 256))
+        BB(0) = AA Mod 256
         MSComm1.Output = BB
         js_cnt = 0
         ARR_JS(0) = 0
-        If Delay(2000) = False Then
+        If Delay(xzsj_z) = False Then
             Txb_xxck.Text = Txb_xxck.Text & "程序烧写未收到返回值，检查连接是否断开!" + vbCrLf
             ISP_XZ = False
         Else
@@ -561,8 +561,8 @@ Public Class Form1
                         ' BZ(0) = 0 becomes 48, BZ(1) = &H1E becomes &H42, BZ(2) to BZ(5) are
                         ' digits shifted by 48, and BZ(6) to BZ(8) = 0 become 48. A code starting
                         ' "1234" gives 48, &H42, 49, 50, 51, 52, 48, 48, 48.
-                        If BZ(i - (240 + 1)) <> &H1E Then
-                            CC(i) = 48 + BZ(i - (240 + 1))
+                        If BZ(i - 241) <> &H1E Then
+                            CC(i) = 48 + BZ(i - 241)
                         Else
                             CC(i) = &H42
                         End If
@@ -582,14 +582,14 @@ Public Class Form1
             AA = AA + CC(i)
         Next
         MSComm1.Output = CC
-        BB(0) = Val("&H" & Hex(AA Mod 256))
+        BB(0) = AA Mod 256
         MSComm1.Output = BB
         ' Drops anything already received, so only the answer to this block is waited on.
         MSComm1.InBufferCount = 0
         MSComm1.RThreshold = 2
         js_cnt = 0
         ARR_JS(0) = 0
-        If Delay(2000) = False Then
+        If Delay(xzsj_z) = False Then
             Txb_xxck.Text = Txb_xxck.Text & "程序烧写未收到返回值，检查连接是否断开!" + vbCrLf
             ISP_EEP = False
         Else
