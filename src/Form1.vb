@@ -72,21 +72,21 @@ Public Class Form1
     Private Const xzsj_z As Integer = 2000
     Private Sub BindPort() '串口检测
         Try
-            Dim tch, tch2, tch3 As String
-            tch = 0
-            For Each tch2 In System.IO.Ports.SerialPort.GetPortNames()
-                Cmb_comm.Items.Add(tch2)
-                tch3 = Len(tch2) - Len(tch2.TrimEnd("0123456789".ToCharArray()))
+            Dim highestPort, portName, digitCount As String
+            highestPort = 0
+            For Each portName In System.IO.Ports.SerialPort.GetPortNames()
+                Cmb_comm.Items.Add(portName)
+                digitCount = Len(portName) - Len(portName.TrimEnd("0123456789".ToCharArray()))
                 ' Keeps the highest port number, the digits that end the name: "COM12" gives 12,
                 ' "/dev/ttyUSB1" gives 1. A name without them throws, ending the scan at the catch
                 ' message.
-                If CInt(Strings.Right(tch2, tch3)) > tch Then tch = CInt(Strings.Right(tch2, tch3))
+                If CInt(Strings.Right(portName, digitCount)) > highestPort Then highestPort = CInt(Strings.Right(portName, digitCount))
             Next
 
             ' dkh stays "0" when no port exists, which the button handlers test with CDbl.
-            If tch <> 0 Then
-                dkh = tch
-                Cmb_comm.Text = "Com" & tch
+            If highestPort <> 0 Then
+                dkh = highestPort
+                Cmb_comm.Text = "Com" & highestPort
                 Me.Label8.Text = "已为您自动选择端口"
                 Me.Label9.Text = "点下三角下拉列表可自行选择"
                 Me.Label8.ForeColor = Color.Blue
@@ -212,9 +212,9 @@ Public Class Form1
     End Sub
 
     Private Sub Cmb_comm_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Cmb_comm.SelectedIndexChanged
-        Dim tch As Integer
-        tch = Len(Cmb_comm.SelectedItem) - Len(Cmb_comm.SelectedItem.TrimEnd("0123456789".ToCharArray()))
-        dkh = CInt(Strings.Right(Cmb_comm.SelectedItem, tch))
+        Dim digitCount As Integer
+        digitCount = Len(Cmb_comm.SelectedItem) - Len(Cmb_comm.SelectedItem.TrimEnd("0123456789".ToCharArray()))
+        dkh = CInt(Strings.Right(Cmb_comm.SelectedItem, digitCount))
         But_dkck.Enabled = True
 
     End Sub
@@ -251,14 +251,14 @@ Public Class Form1
     ''' the end.
     ''' </summary>
     Private Function dm_zh(ByVal qs1 As Integer, ByVal cd As Integer) As String
-        Dim AA(0 To cd) As Byte
+        Dim bytes(0 To cd) As Byte
         Dim i As Integer
         For i = qs1 To qs1 + cd - 1
             If YD_File_Data_Buffer(i - 1) <> 32 Then
-                AA(i - qs1) = YD_File_Data_Buffer(i - 1)
+                bytes(i - qs1) = YD_File_Data_Buffer(i - 1)
             End If
         Next
-        dm_zh = System.Text.Encoding.Default.GetChars(AA)
+        dm_zh = System.Text.Encoding.Default.GetChars(bytes)
     End Function
     Function LoadFile(ByVal FileName As String) As Boolean
         Dim FilebufferLenght As Long
@@ -331,62 +331,62 @@ Public Class Form1
     End Function
 
     Private Sub But_dkwj_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles But_dkwj.Click '读取程序文件Hex    并显示在Rtb_wjnr.Text里
-        Dim tch As Integer
-        Dim tch2 As Boolean
-        Dim tch3 As String
-        Dim tch4 As Integer
-        Dim tch5 As Long
-        Dim tch6 As String
-        Dim i As Integer
-        Dim tch7 As String
-        Dim tch42, tch43, tch44 As Integer
+        Dim rowLength As Integer
+        Dim loaded As Boolean
+        Dim offsetText As String
+        Dim rowCount As Integer
+        Dim offset As Long
+        Dim rows As String
+        Dim sum As Integer
+        Dim rowBytes As String
+        Dim row, pad, column As Integer
 
         OpenFileDialog1.Filter = "下载文件 (*.XH)|*.XH"
         OpenFileDialog1.FilterIndex = 2
         OpenFileDialog1.RestoreDirectory = True
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            tch2 = LoadFile(OpenFileDialog1.FileName)
-            If tch2 = True Then
-                i = 0
+            loaded = LoadFile(OpenFileDialog1.FileName)
+            If loaded = True Then
+                sum = 0
                 Rtb_wjnr.Text = "地址：  00 01 02 03 04 05 06 07 08 09 0a 0b 0c 0d 0e 0f" & vbNewLine & vbNewLine
 
                 ' Rows of 16 bytes, rounded up; each row starts with its offset as five hex
                 ' digits, so row 3 shows "00030". The last row holds HexFile_Lenght Mod 16 bytes,
                 ' or 16 when that is 0.
-                tch4 = HexFile_Lenght \ 16
-                tch5 = 0
-                If (HexFile_Lenght Mod 16) > 0 Then tch4 = tch4 + 1
-                tch6 = ""
-                For tch42 = 0 To tch4 - 1
-                    tch3 = ""
-                    tch5 = 16 * tch42
-                    For tch43 = 1 To 5 - Len(Hex(tch5))
-                        tch3 = tch3 & "0"
-                    Next tch43
-                    tch3 = tch3 & Hex(tch5) + "   "
-                    tch6 = tch6 + tch3
-                    If tch42 < tch4 - 1 Then
-                        tch = 16
+                rowCount = HexFile_Lenght \ 16
+                offset = 0
+                If (HexFile_Lenght Mod 16) > 0 Then rowCount = rowCount + 1
+                rows = ""
+                For row = 0 To rowCount - 1
+                    offsetText = ""
+                    offset = 16 * row
+                    For pad = 1 To 5 - Len(Hex(offset))
+                        offsetText = offsetText & "0"
+                    Next pad
+                    offsetText = offsetText & Hex(offset) + "   "
+                    rows = rows + offsetText
+                    If row < rowCount - 1 Then
+                        rowLength = 16
                     Else
-                        tch = HexFile_Lenght Mod 16
-                        If tch = 0 Then tch = 16
+                        rowLength = HexFile_Lenght Mod 16
+                        If rowLength = 0 Then rowLength = 16
                     End If
-                    tch7 = ""
-                    For tch44 = 0 To tch - 1
+                    rowBytes = ""
+                    For column = 0 To rowLength - 1
                         ' Running byte sum for the checksum label. Past 65535 it drops by 65535,
                         ' so 65530 + 10 gives 5.
-                        i = i + Hex_File_Data_Buffer(tch42 * 16 + tch44)
-                        If i > BUFFERLEN Then i = i - BUFFERLEN
-                        tch7 = tch7 & Dec2Hex(Hex_File_Data_Buffer(tch42 * 16 + tch44)) & " "
-                    Next tch44
-                    tch6 = tch6 + tch7 & vbNewLine
-                Next tch42
-                Rtb_wjnr.Text = Rtb_wjnr.Text + tch6
+                        sum = sum + Hex_File_Data_Buffer(row * 16 + column)
+                        If sum > BUFFERLEN Then sum = sum - BUFFERLEN
+                        rowBytes = rowBytes & Dec2Hex(Hex_File_Data_Buffer(row * 16 + column)) & " "
+                    Next column
+                    rows = rows + rowBytes & vbNewLine
+                Next row
+                Rtb_wjnr.Text = Rtb_wjnr.Text + rows
                 Lab_xyh.Text = rjxym
 
                 ' Hex gives uppercase digits without leading zeros. The label shows the sum only
                 ' when that text equals rjxym, and keeps rjxym otherwise.
-                If Lab_xyh.Text = Hex(i) Then Lab_xyh.Text = "效应和：" & Hex(i)
+                If Lab_xyh.Text = Hex(sum) Then Lab_xyh.Text = "效应和：" & Hex(sum)
                 But_sdxz.Enabled = True
 
                 Rtb_wjnr.Select(Rtb_wjnr.TextLength, 1)
@@ -439,35 +439,35 @@ Public Class Form1
     ''' </summary>
     Function ISP_XZ(ByVal idd As Long) As Boolean
         Dim i As Integer
-        Dim AA As Long
-        Dim BB(0 To 0) As Byte
-        Dim CC(0 To 511) As Byte
+        Dim sum As Long
+        Dim oneByte(0 To 0) As Byte
+        Dim block(0 To 511) As Byte
         MSComm1.InBufferCount = 0
         MSComm1.InputLen = 0
-        AA = 63            '发送帧格式
-        BB(0) = 63
+        sum = 63            '发送帧格式
+        oneByte(0) = 63
         ' Header 58 marks a full 512-byte block and 63 a padded last block. The header is counted
         ' in the checksum.
         If xzhsl = 512 Then
-            AA = 58
-            BB(0) = 58
+            sum = 58
+            oneByte(0) = 58
         End If
-        MSComm1.Output = BB
+        MSComm1.Output = oneByte
         Call Delay2(2)
         For i = 0 To 511
             If xzhsl = 512 Then
-                CC(i) = Hex_File_Data_Buffer(idd * 512 + i)
+                block(i) = Hex_File_Data_Buffer(idd * 512 + i)
             Else
-                If i <= xzhsl Then CC(i) = Hex_File_Data_Buffer(idd * 512 + i) Else CC(i) = &HFF
+                If i <= xzhsl Then block(i) = Hex_File_Data_Buffer(idd * 512 + i) Else block(i) = &HFF
             End If
-            AA = AA + CC(i)
+            sum = sum + block(i)
         Next
-        MSComm1.Output = CC
+        MSComm1.Output = block
         Call Delay2(50)
         ' Checksum is the header plus all 512 data bytes, modulo 256. Header 58 and a data sum of
         ' 130000 give 130058 Mod 256 = 10.
-        BB(0) = AA Mod 256
-        MSComm1.Output = BB
+        oneByte(0) = sum Mod 256
+        MSComm1.Output = oneByte
         js_cnt = 0
         ARR_JS(0) = 0
         If Delay(xzsj_z) = False Then
@@ -523,16 +523,16 @@ Public Class Form1
     ''' </summary>
     Function ISP_EEP() As Boolean
         Dim i As Integer
-        Dim AA As Long
-        Dim BB(0 To 0) As Byte
-        Dim CC(0 To 511) As Byte
+        Dim sum As Long
+        Dim oneByte(0 To 0) As Byte
+        Dim block(0 To 511) As Byte
         Dim BZ(0 To 10) As Byte
 
         MSComm1.InBufferCount = 0
         MSComm1.InputLen = 0
-        AA = 62            '发送帧格式
-        BB(0) = 62
-        MSComm1.Output = BB
+        sum = 62            '发送帧格式
+        oneByte(0) = 62
+        MSComm1.Output = oneByte
         GBKEncodeURI(rjdm, 10)
         TextBox7.Text = dm_zh(1, 10)
         For i = 0 To 10
@@ -552,38 +552,38 @@ Public Class Form1
         ' and goes out as 0. The checksum covers header 62 and bytes 0 to 510.
         For i = 0 To 289
             If i < 10 Then
-                CC(i) = rjbh_z(i)
+                block(i) = rjbh_z(i)
             Else
                 If i < 209 Then
-                    CC(i) = YD_File_Data_Buffer(i)
+                    block(i) = YD_File_Data_Buffer(i)
                 Else
                     If i > 240 And i < 250 Then
                         ' BZ(0) = 0 becomes 48, BZ(1) = &H1E becomes &H42, BZ(2) to BZ(5) are
                         ' digits shifted by 48, and BZ(6) to BZ(8) = 0 become 48. A code starting
                         ' "1234" gives 48, &H42, 49, 50, 51, 52, 48, 48, 48.
                         If BZ(i - 241) <> &H1E Then
-                            CC(i) = 48 + BZ(i - 241)
+                            block(i) = 48 + BZ(i - 241)
                         Else
-                            CC(i) = &H42
+                            block(i) = &H42
                         End If
 
                     Else
-                        CC(i) = &HFF
+                        block(i) = &HFF
 
                     End If
 
                 End If
 
             End If
-            AA = AA + CC(i)
+            sum = sum + block(i)
         Next
         For i = 290 To 510
-            CC(i) = &HFF
-            AA = AA + CC(i)
+            block(i) = &HFF
+            sum = sum + block(i)
         Next
-        MSComm1.Output = CC
-        BB(0) = AA Mod 256
-        MSComm1.Output = BB
+        MSComm1.Output = block
+        oneByte(0) = sum Mod 256
+        MSComm1.Output = oneByte
         ' Drops anything already received, so only the answer to this block is waited on.
         MSComm1.InBufferCount = 0
         MSComm1.RThreshold = 2
@@ -612,7 +612,7 @@ Public Class Form1
     Function XZZCCX() As Boolean '串口下载
         Dim IDD As Integer '传输数据标识
         Dim STXZSB As Integer
-        Dim AA1() As Byte
+        Dim linkRequest() As Byte
         If But_dkck.Enabled = True Then
             Call MsgBox("请先开启通信口")
             XZZCCX = False
@@ -655,8 +655,8 @@ Public Class Form1
                 ' Normal mode sends ten &HAC bytes and waits up to 20 s. A two-byte CA 01 reply
                 ' triggers the FC 02 FF CF command and a 2 s wait. Any other two-byte reply goes
                 ' on without it, and any other length fails.
-                AA1 = New Byte() {&HAC, &HAC, &HAC, &HAC, &HAC, &HAC, &HAC, &HAC, &HAC, &HAC}
-                MSComm1.Output = AA1
+                linkRequest = New Byte() {&HAC, &HAC, &HAC, &HAC, &HAC, &HAC, &HAC, &HAC, &HAC, &HAC}
+                MSComm1.Output = linkRequest
                 If Delay(20000) = False Then
                     Txb_xxck.Text = Txb_xxck.Text & "设备复位失败1" + vbCrLf
                     XZZCCX = False
@@ -715,8 +715,8 @@ Public Class Form1
                     ' is above it.
                     If TextBox1.Text >= TextBox2.Text Or CheckBox2.Checked = False Or CheckBox1.Checked = False Or TXZ = 1 Then   '文件版本不低于机器版本
                         js_cnt = 0
-                        AA1 = New Byte() {&HAC, &HAC, &HAC, &HAC, &HAC, &HAC, &HAC, &HAC, &HAC, &HAC}
-                        MSComm1.Output = AA1
+                        linkRequest = New Byte() {&HAC, &HAC, &HAC, &HAC, &HAC, &HAC, &HAC, &HAC, &HAC, &HAC}
+                        MSComm1.Output = linkRequest
                         MSComm1.InBufferCount = 0
                         If Delay(2000) = False Then
                             Txb_xxck.Text = Txb_xxck.Text & "设备复位失败" + vbCrLf
@@ -873,12 +873,12 @@ Public Class Form1
                 Exit Sub
             End If
             If RB_sbsj.Checked = True Then
-                Dim bb As String
+                Dim fileNumber As String
                 ' Takes the eight characters before the three-character extension: a name ending
                 ' 12345678.XH gives 12345678. Both sides are read as hex numbers. OK on the prompt
                 ' closes the port and stops the update; Cancel goes on.
-                bb = Mid(Lab_wjm.Text, Len(Lab_wjm.Text) - 10, 8)
-                If (Val("&H" & Trim(rjbh)) = Val("&H" & Trim(bb))) Then
+                fileNumber = Mid(Lab_wjm.Text, Len(Lab_wjm.Text) - 10, 8)
+                If (Val("&H" & Trim(rjbh)) = Val("&H" & Trim(fileNumber))) Then
                     If MsgBox("本机软件已是最高版本，不建议升级！" + vbNewLine + "如需继续升级请选择【取消】", MsgBoxStyle.OkCancel, "升级提示") = MsgBoxResult.Ok Then
                         MSComm1.PortOpen = False
                         Exit Sub
@@ -959,16 +959,16 @@ Public Class Form1
     End Sub
 
     Private Function dm_zh2(ByVal qs1 As Integer, ByVal cd As Integer) As String
-        Dim ypx(0 To cd) As Byte
+        Dim bytes(0 To cd) As Byte
         Dim i As Integer
         For i = qs1 To qs1 + cd - 1
             If ARR_JS(i - 1) <> 32 Then
-                ypx(i - qs1) = ARR_JS(i - 1)
+                bytes(i - qs1) = ARR_JS(i - 1)
             End If
 
         Next
 
-        dm_zh2 = System.Text.Encoding.Default.GetChars(ypx)
+        dm_zh2 = System.Text.Encoding.Default.GetChars(bytes)
 
     End Function
     ''' <summary>
